@@ -47,12 +47,16 @@ Public Class EMR_ChangePassword
             If objUserDTO.UserName.Trim.Length > 0 Then
                 objUserProfileBLL.ChangePassword(Session("UserName"), txtOldPass.Value.Trim, txtNewPass.Value.Trim)
                 RunScript("ShowSuccess('Password Changed Successfully.');")
+            Else
+                RunScript("ShowError('Error','Password could not be changed.');")
             End If
             Return True
         Catch ex As Exception
             ' A wrong old password is recognised only by this text in the exception message.
             If ex.Message.Contains("Invalid Password") Then
                 RunScript("ShowError('Error','Old Password is not valid.');")
+            Else
+                RunScript("ShowError('Error','Password could not be changed.');")
             End If
             Return False
         End Try

@@ -33,6 +33,11 @@ Public Class ChangePasswordTests
         Assert.Equal("ShowError('Error','Please Give Confirm Password .');", browser.Save("nurse123", "new1", ""))
         Assert.Equal("ShowError('Error','New and Confirm Passwords are Not Matching.');", browser.Save("nurse123", "new1", "new2"))
         Assert.Equal("ShowError('Error','Old Password is not valid.');", browser.Save("wrong", "new1", "new1"))
+        Dim expired As New Browser With {.Page = browser.Page}
+        Assert.Equal("ShowError('Error','Password could not be changed.');", expired.Save("nurse123", "new1", "new1"))
         Assert.Equal(profiles, File.ReadAllText(Site.ProfilesPath))
+        File.WriteAllText(Site.ProfilesPath, "")
+        Assert.Equal("ShowError('Error','Password could not be changed.');", browser.Save("nurse123", "new1", "new1"))
+        File.WriteAllText(Site.ProfilesPath, profiles)
     End Sub
 End Class
